@@ -1,5 +1,9 @@
 Public Class AddFavoriteTests
 
+    Private Shared Function NewHome() As String
+        Return Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
+    End Function
+
     Private Shared Sub AddThroughForm(home As String, name As String, url As String)
         Environment.SetEnvironmentVariable("HOME", home)
         Using form As New 乐听网络语音浏览器.Form1()
@@ -12,7 +16,7 @@ Public Class AddFavoriteTests
 
     <Fact>
     Public Sub ClickWritesAndReplacesShortcut()
-        Dim home = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
+        Dim home = NewHome()
         Dim shortcut = Path.Combine(home, "Favorites", "site.URL")
         AddThroughForm(home, "site", "http://a.example/")
         Assert.Equal({"[InternetShortcut]", "URL=http://a.example/"}, File.ReadAllLines(shortcut))
@@ -22,7 +26,7 @@ Public Class AddFavoriteTests
 
     <Fact>
     Public Sub NameLeadingOutsideFavoritesWritesNothing()
-        Dim home = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
+        Dim home = NewHome()
         AddThroughForm(home, "..\outside", "http://a.example/")
         Assert.Empty(Directory.GetFiles(home, "*", SearchOption.AllDirectories))
     End Sub
