@@ -45,27 +45,38 @@ Module Module1
             Dim sPath As String = Space(255)
             If SHGetSpecialFolderLocation(0, SpecialShellFolderIDs.CSIDL_FAVORITES, pidl) = 0 Then
                 If pidl <> 0 Then
-                    If SHGetPathFromIDList(pidl, sPath) Then
-                        ' The API writes a null-terminated path into the 255-space buffer, so keep
-                        ' only the text before the first null.
-                        If InStr(1, sPath, vbNullChar) Then sPath = Mid(sPath, 1, InStr(1, sPath, vbNullChar) - 1)
-                        ' The trailing backslash makes baseDir end in "\", so a sibling folder
-                        ' such as "Favorites2" cannot pass the prefix test.
-                        If Right(sPath, 1) <> "\" Then sPath = sPath & "\"
-                        Dim baseDir As String = System.IO.Path.GetFullPath(sPath)
-                        sPath = System.IO.Path.GetFullPath(sPath & SiteName & ".URL")
-                        ' A SiteName holding "..\" or a rooted path resolves outside Favorites and
-                        ' fails this test, so nothing is written.
-                        If sPath.StartsWith(baseDir, StringComparison.OrdinalIgnoreCase) Then
-                            ' Output mode replaces any existing shortcut with the same name.
-                            FileOpen(fileNum, sPath, OpenMode.Output, OpenAccess.Default, OpenShare.Default, -1)
-                            PrintLine(fileNum, "[InternetShortcut]")
-                            PrintLine(fileNum, "URL=" & URL)
-                            FileClose(fileNum)
+                    Try
+                        If SHGetPathFromIDList(pidl, sPath) Then
+                            ' The API writes a null-terminated path into the 255-space buffer, so keep
+                            ' only the text before the first null.
+                            If InStr(1, sPath, vbNullChar) Then sPath = Mid(sPath, 1, InStr(1, sPath, vbNullChar) - 1)
+                            ' The trailing backslash makes baseDir end in "\", so a sibling folder
+                            ' such as "Favorites2" cannot pass the prefix test.
+                            If Right(sPath, 1) <> "\" Then sPath = sPath & "\"
+                            Dim baseDir As String = System.IO.Path.GetFullPath(sPath)
+                            ' Characters a file name cannot hold become "_"; "\" stays the folder separator.
+                            Dim fileName As String = SiteName
+                            For Each c As Char In System.IO.Path.GetInvalidFileNameChars()
+                                If c <> "\"c Then fileName = fileName.Replace(c, "_"c)
+                            Next
+                            sPath = System.IO.Path.GetFullPath(sPath & fileName & ".URL")
+                            ' A SiteName holding "..\" or a rooted path resolves outside Favorites and
+                            ' fails this test, so nothing is written.
+                            If sPath.StartsWith(baseDir, StringComparison.OrdinalIgnoreCase) Then
+                                ' Output mode replaces any existing shortcut with the same name.
+                                FileOpen(fileNum, sPath, OpenMode.Output, OpenAccess.Default, OpenShare.Default, -1)
+                                Try
+                                    PrintLine(fileNum, "[InternetShortcut]")
+                                    PrintLine(fileNum, "URL=" & URL)
+                                Finally
+                                    FileClose(fileNum)
+                                End Try
+                            End If
                         End If
-                    End If
-                    ' Free the shell-allocated ID list even when the path lookup fails.
-                    CoTaskMemFree(pidl)
+                    Finally
+                        ' Free the shell-allocated ID list even when the path lookup fails.
+                        CoTaskMemFree(pidl)
+                    End Try
                 End If
             End If
         Catch

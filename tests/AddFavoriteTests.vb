@@ -22,6 +22,8 @@ Public Class AddFavoriteTests
         Assert.Equal({"[InternetShortcut]", "URL=http://a.example/"}, File.ReadAllLines(shortcut))
         AddThroughForm(home, "site", "http://b.example/")
         Assert.Equal({"[InternetShortcut]", "URL=http://b.example/"}, File.ReadAllLines(shortcut))
+        AddThroughForm(home, "AC/DC", "http://a.example/")
+        Assert.True(File.Exists(Path.Combine(home, "Favorites", "AC_DC.URL")))
     End Sub
 
     <Fact>
