@@ -34,7 +34,7 @@ Module Module1
     End Enum
     Private Declare Function SHGetSpecialFolderLocation Lib "shell32.dll" (ByVal hwndOwner As Integer, ByVal nFolder As SpecialShellFolderIDs, ByRef pidl As Integer) As Integer
     Private Declare Function SHGetPathFromIDList Lib "shell32.dll" Alias "SHGetPathFromIDListA" (ByVal pidl As Integer, ByVal pszPath As String) As Integer
-    Private Declare Sub CoTaskMemFree Lib "ole32.dll" (ByVal pv_Renamed As Integer)
+    Private Declare Sub CoTaskMemFree Lib "ole32.dll" (ByVal pv As Integer)
 
     Public Sub AddFavorite(ByRef SiteName As String, ByRef URL As String)
         Err.Clear()
