@@ -39,8 +39,7 @@ Module Module1
     Public Sub AddFavorite(ByRef SiteName As String, ByRef URL As String)
         Err.Clear()
         Try
-            Dim fileNum As Short
-            fileNum = FreeFile()
+            Dim fileNum As Integer = FreeFile()
             Dim pidl As Integer
             Dim sPath As String = Space(255)
             If SHGetSpecialFolderLocation(0, SpecialShellFolderIDs.CSIDL_FAVORITES, pidl) = 0 Then
